@@ -82,7 +82,7 @@ On Error GoTo error1
         My.Computer.FileSystem.MoveFile("data\font30x40bankgoth.tga", "SData\data\font30x40bankgoth.tga")
         My.Computer.FileSystem.MoveFile("data\gd_flor.dds", "SData\data\gd_flor.dds")
         My.Computer.FileSystem.MoveFile("data\hnd_pct_master.dds", "SData\data\hnd_pct_master.dds")
-        My.Computer.FileSystem.MoveFile("data\HUD.INI", "SData\data\HUD.ini")
+        My.Computer.FileSystem.MoveFile("data\HUD.ini", "SData\data\HUD.ini")
         My.Computer.FileSystem.MoveFile("data\hud_driverseat.dds", "SData\data\hud_driverseat.dds")
         My.Computer.FileSystem.MoveFile("data\hud_gunseat.dds", "SData\data\hud_gunseat.dds")
         My.Computer.FileSystem.MoveFile("data\hud_passseat.dds", "SData\data\hud_passseat.dds")
@@ -211,7 +211,7 @@ On Error GoTo error1
         My.Computer.FileSystem.MoveFile("SData\data\font30x40bankgoth.tga", "data\font30x40bankgoth.tga")
         My.Computer.FileSystem.MoveFile("SData\data\gd_flor.dds", "data\gd_flor.dds")
         My.Computer.FileSystem.MoveFile("SData\data\hnd_pct_master.dds", "data\hnd_pct_master.dds")
-        My.Computer.FileSystem.MoveFile("SData\data\HUD.INI", "data\HUD.ini")
+        My.Computer.FileSystem.MoveFile("SData\data\HUD.ini", "data\HUD.ini")
         My.Computer.FileSystem.MoveFile("SData\data\hud_driverseat.dds", "data\hud_driverseat.dds")
         My.Computer.FileSystem.MoveFile("SData\data\hud_gunseat.dds", "data\hud_gunseat.dds")
         My.Computer.FileSystem.MoveFile("SData\data\hud_passseat.dds", "data\hud_passseat.dds")
@@ -332,7 +332,7 @@ error1:
 
             MsgBox("No Update Required")
 
-            Kill("Skinman.txt")
+            Kill("SkinMan.txt")
 
             Exit Sub
 
@@ -348,7 +348,7 @@ error1:
 
         If updex = DialogResult.Yes Then GoTo normalskin
 
-        Kill("Skinman.txt")
+        Kill("SkinMan.txt")
 
         Exit Sub
 
@@ -399,7 +399,7 @@ On Error Resume Next
         My.Computer.FileSystem.MoveFile("SData\data\font30x40bankgoth.tga", "data\font30x40bankgoth.tga")
         My.Computer.FileSystem.MoveFile("SData\data\gd_flor.dds", "data\gd_flor.dds")
         My.Computer.FileSystem.MoveFile("SData\data\hnd_pct_master.dds", "data\hnd_pct_master.dds")
-        My.Computer.FileSystem.MoveFile("SData\data\HUD.INI", "data\HUD.ini")
+        My.Computer.FileSystem.MoveFile("SData\data\HUD.ini", "data\HUD.ini")
         My.Computer.FileSystem.MoveFile("SData\data\hud_driverseat.dds", "data\hud_driverseat.dds")
         My.Computer.FileSystem.MoveFile("SData\data\hud_gunseat.dds", "data\hud_gunseat.dds")
         My.Computer.FileSystem.MoveFile("SData\data\hud_passseat.dds", "data\hud_passseat.dds")
@@ -489,7 +489,7 @@ On Error Resume Next
 
         MsgBox("Launching Update, Application will now close")
 
-        Kill("Skinman.txt")
+        Kill("SkinMan.txt")
 
         Shell("up.exe", AppWinStyle.MinimizedFocus)
 
@@ -501,7 +501,7 @@ error1:
 
         MsgBox("A probem was detected and Skin Manager has stopped" & vbCrLf & "Error Number" & vbCrLf & Err.Number & vbCrLf & "Error Description:" & vbCrLf & Err.Description)
 
-        Kill("Skinman.txt")
+        Kill("SkinMan.txt")
 
         Exit Sub
 
@@ -566,7 +566,7 @@ error1:
         My.Computer.FileSystem.MoveFile("data\font30x40bankgoth.tga", "SData\data\font30x40bankgoth.tga")
         My.Computer.FileSystem.MoveFile("data\gd_flor.dds", "SData\data\gd_flor.dds")
         My.Computer.FileSystem.MoveFile("data\hnd_pct_master.dds", "SData\data\hnd_pct_master.dds")
-        My.Computer.FileSystem.MoveFile("data\HUD.INI", "SData\data\HUD.ini")
+        My.Computer.FileSystem.MoveFile("data\HUD.ini", "SData\data\HUD.ini")
         My.Computer.FileSystem.MoveFile("data\hud_driverseat.dds", "SData\data\hud_driverseat.dds")
         My.Computer.FileSystem.MoveFile("data\hud_gunseat.dds", "SData\data\hud_gunseat.dds")
         My.Computer.FileSystem.MoveFile("data\hud_passseat.dds", "SData\data\hud_passseat.dds")
@@ -645,11 +645,12 @@ error1:
         My.Computer.FileSystem.MoveFile("data\w_ramj.dds", "SData\data\w_ramj.dds")
         My.Computer.FileSystem.MoveFile("data\w_rocketlscrn1.dds", "SData\data\w_rocketlscrn1.dds")
         My.Computer.FileSystem.MoveFile("data\w_voltdisplay.dds", "SData\data\w_voltdisplay.dds")
+        My.Computer.FileSystem.MoveFile("data\wep_pct_master.dds", "SData\data\wep_pct_master.dds")
         'Delete Skin Manager
         On Error Resume Next
         My.Computer.FileSystem.DeleteDirectory("SData", FileIO.DeleteDirectoryOption.DeleteAllContents)
-        Kill("version.txt")
-        My.Computer.FileSystem.WriteAllText("version.txt", "Self Destructed", True)
+        Kill("Version.txt")
+        My.Computer.FileSystem.WriteAllText("Version.txt", "Self Destructed", True)
 
 
 nonan:
