@@ -3,7 +3,7 @@
 ' started through the shell runs without it. Form1's Shell call binds to this module.
 Module ShellStandIn
 
-    Function Shell(ByVal PathName As String, Optional ByVal Style As AppWinStyle = AppWinStyle.MinimizedFocus) As Integer
+    Function Shell(ByVal PathName As String, ByVal Style As AppWinStyle) As Integer
         Dim start As New ProcessStartInfo(PathName)
         start.UseShellExecute = True
         Select Case Style
