@@ -29,6 +29,10 @@ Public MustInherit Class GameFolder
         Return Forms.Form1
     End Function
 
+    Protected Shared Sub DeletePath()
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Wow6432Node\CytaFen").DeleteValue("RenegadeSkin", False)
+    End Sub
+
     Protected Shared Sub ClickOn(ByVal label As Label)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(label, {EventArgs.Empty})
     End Sub
@@ -51,7 +55,7 @@ Public MustInherit Class GameFolder
         Next
         Boxes.Dispose()
         If SavedPath Is Nothing Then
-            Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Wow6432Node\CytaFen").DeleteValue("RenegadeSkin", False)
+            DeletePath()
         Else
             Microsoft.Win32.Registry.SetValue(PathKey, "RenegadeSkin", SavedPath)
         End If

@@ -5,7 +5,7 @@ Public Class JobTests
 
     <Fact>
     Sub Start_ShowsThePathAndEnablesTheButtonsByState()
-        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Wow6432Node\CytaFen").DeleteValue("RenegadeSkin", False)
+        DeletePath()
         Dim form = Open()
         Assert.Equal("ERROR SKIN NOT INSTALLED", form.Label1.Text)
         Assert.Equal("Y", File.ReadAllText("SkinInstall.txt"))
