@@ -479,7 +479,7 @@ On Error Resume Next
         My.Computer.FileSystem.MoveFile("SData\data\w_rocketlscrn1.dds", "data\w_rocketlscrn1.dds")
         My.Computer.FileSystem.MoveFile("SData\data\w_voltdisplay.dds", "data\w_voltdisplay.dds")
         My.Computer.FileSystem.MoveFile("SData\data\wep_pct_master.dds", "data\wep_pct_master.dds")
-On Error Resume Next
+On Error GoTo error1
         '       Lnch Updater
 
 
@@ -501,7 +501,7 @@ error1:
 
         MsgBox("A probem was detected and Skin Manager has stopped" & vbCrLf & "Error Number" & vbCrLf & Err.Number & vbCrLf & "Error Description:" & vbCrLf & Err.Description)
 
-        Kill("SkinMan.txt")
+        If My.Computer.FileSystem.FileExists("SkinMan.txt") Then Kill("SkinMan.txt")
 
         Exit Sub
 
@@ -530,7 +530,7 @@ error1:
         My.Computer.FileSystem.WriteAllText("SkinInstall.txt", "SD", True)
         'Delete Skin
         On Error Resume Next
-        My.Computer.FileSystem.RenameFile("shaders.dll", "shaders.dll2")
+        If Dir("SData\shaders.dll") <> "" Then My.Computer.FileSystem.RenameFile("shaders.dll", "shaders.dll2")
         My.Computer.FileSystem.MoveFile("shaders.dll2", "SData\shaders.dll2")
         My.Computer.FileSystem.MoveFile("SData\shaders.dll", "shaders.dll")
         My.Computer.FileSystem.MoveFile("data\19_bmflare1.dds", "SData\data\19_bmflare1.dds")

@@ -64,7 +64,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub Update_SameVersionNeedsNone_NewerOneAnsweredNoChangesNothing()
+    Sub Update_SameVersionNeedsNone_NewerOneAnsweredNoChangesNothing_OfflineShowsTheError()
         Dim served = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SkinMan.txt"))
         Dim form = Open()
         Dim before = Directory.GetFiles(".", "*", SearchOption.AllDirectories)
@@ -77,6 +77,15 @@ Public Class JobTests
         form.Button3.PerformClick()
         Assert.Equal("No Update Required", Messages.Last())
         Assert.False(File.Exists("SkinMan.txt"))
+        ' Offline: a proxy that nothing answers stands for a network that cannot be reached.
+        Dim proxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
+        Try
+            form.Button3.PerformClick()
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+        End Try
+        Assert.StartsWith("A probem was detected", Messages.Last())
     End Sub
 
     <Fact>
@@ -144,5 +153,15 @@ Public Class JobTests
         Assert.Equal("Self Destructed", File.ReadAllText("Version.txt"))
         Assert.Equal("SD", File.ReadAllText("SkinInstall.txt"))
         Assert.Equal({False, False, False, True}, {form.Button1.Enabled, form.Button2.Enabled, form.Button7.Enabled, form.Button3.Enabled})
+    End Sub
+
+    <Fact>
+    Sub SelfDestruct_AfterUninstall_KeepsTheGamesShaders()
+        Dim form = Open()
+        form.Button2.PerformClick()
+        Answer = "Yes"
+        form.Button7.PerformClick()
+        Assert.False(File.Exists("shaders.dll2"))
+        Assert.StartsWith("The game's", File.ReadAllText("shaders.dll"))
     End Sub
 End Class
