@@ -6,18 +6,18 @@ Public Class Form1
         Label1.Text = (skinPath)
 
 
-        Dim save As Boolean
-        save = My.Computer.FileSystem.FileExists("SkinInstall.txt")
-        If save = True Then
-            GoTo one
+        Dim installFileExists As Boolean
+        installFileExists = My.Computer.FileSystem.FileExists("SkinInstall.txt")
+        If installFileExists = True Then
+            GoTo readState
         Else
             My.Computer.FileSystem.WriteAllText("SkinInstall.txt", "Y", True)
         End If
-one:
-        Dim stupid As String
-        stupid = My.Computer.FileSystem.ReadAllText("SkinInstall.txt")
+readState:
+        Dim installState As String
+        installState = My.Computer.FileSystem.ReadAllText("SkinInstall.txt")
 
-        Select Case stupid
+        Select Case installState
             Case "Y"
                 Button1.Enabled = False
             Case "SD"
@@ -340,13 +340,13 @@ error1:
 
         ' Load Dialog
 
-        Dim updex As System.Windows.Forms.DialogResult
+        Dim updateAnswer As System.Windows.Forms.DialogResult
 
-        updex = MessageBox.Show("Your Versoin is " + current + " The Servers Version Is: " + update + ", Would you like to install? CLOSE RENEGADE", "Update Required", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
+        updateAnswer = MessageBox.Show("Your Versoin is " + current + " The Servers Version Is: " + update + ", Would you like to install? CLOSE RENEGADE", "Update Required", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 
         ' Dialog Open
 
-        If updex = DialogResult.Yes Then GoTo normalskin
+        If updateAnswer = DialogResult.Yes Then GoTo normalskin
 
         Kill("SkinMan.txt")
 
@@ -517,10 +517,10 @@ error1:
         Dim sd As System.Windows.Forms.DialogResult
         sd = MessageBox.Show("Are You Sure You Want To Self Destrust. The only way to use the program is to click the update button.", "CAUTION", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
         If sd = DialogResult.No Then
-            GoTo nonan
+            GoTo done
         End If
         If sd = DialogResult.Cancel Then
-            GoTo nonan
+            GoTo done
         End If
         ' Normal Uninstall
         Button1.Enabled = False
@@ -653,7 +653,7 @@ error1:
         My.Computer.FileSystem.WriteAllText("Version.txt", "Self Destructed", True)
 
 
-nonan:
+done:
         Exit Sub
 
 
