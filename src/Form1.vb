@@ -3,7 +3,7 @@ Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim skinPath As String
         skinPath = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\CytaFen", "RenegadeSkin", "ERROR SKIN NOT INSTALLED")
-        Label1.Text = (skinPath)
+        Label1.Text = skinPath
 
 
         Dim installFileExists As Boolean
@@ -358,7 +358,6 @@ On Error Resume Next
 
         Kill("up.exe")
 On Error Resume Next
-        On Error Resume Next
         Kill("SkinInstall.txt")
         Button1.Enabled = False
         Button2.Enabled = True
